@@ -38,6 +38,15 @@ namespace Cosmic191Lib
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(12)]
         public virtual extern void ResetEmergency();
+        public virtual extern event INewcosmic19Events_destroyed_1EventHandler destroyed_1;
+        public virtual extern event INewcosmic19Events_objectNameChangedEventHandler objectNameChanged;
+        public virtual extern event INewcosmic19Events_MachineStateEventHandler MachineState;
+        public virtual extern event INewcosmic19Events_ErrorEmittedEventHandler ErrorEmitted;
+        public virtual extern event INewcosmic19Events_MarkingCompleteEventHandler MarkingComplete;
+        public virtual extern event INewcosmic19Events_MarkingStoppedEventHandler MarkingStopped;
+        public virtual extern event INewcosmic19Events_MarkingStartedEventHandler MarkingStarted;
+        public virtual extern event INewcosmic19Events_WaitingforStartSwitchEventHandler WaitingforStartSwitch;
+        public virtual extern event INewcosmic19Events_DebugMessageEventHandler DebugMessage;
     }
 
     /// <summary>

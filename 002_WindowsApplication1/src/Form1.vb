@@ -1,4 +1,4 @@
-Imports Cosmic167211Lib
+Imports Cosmic191Lib
 
 Public Class Form1
     ''' <summary>

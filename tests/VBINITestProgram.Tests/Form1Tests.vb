@@ -116,11 +116,15 @@ Public Class Form1Tests
         Write("AppStatus=1", "WaitforStartSwitch=1", "EndofMarking=0")
         PointAtIni()
         Connected()
+        ' BeginInvoke needs the window's handle.
         Dim handle As IntPtr = form.Handle
         ' Once the form has cleared WaitforStartSwitch, it waits for the end of marking; then the
         ' user presses Stop Marking, and the software answers the trigger with its error.
-        Dim answers = Software("?StartMarkingCommand=1", "MarkingStatus=1", "?WaitforStartSwitch=0")
-        answers = answers.ContinueWith(Sub() form.BeginInvoke(Sub() Raise("button5", "OnClick"))).ContinueWith(Sub() Software("?TriggerStop=1", "ErrorMessage=Marking stopped").Wait())
+        Dim answers = Tasks.Task.Run(Sub()
+                                         Software("?StartMarkingCommand=1", "MarkingStatus=1", "?WaitforStartSwitch=0").Wait()
+                                         form.BeginInvoke(Sub() Raise("button5", "OnClick"))
+                                         Software("?TriggerStop=1", "ErrorMessage=Marking stopped").Wait()
+                                     End Sub)
 
         Raise("button3", "OnClick")
 

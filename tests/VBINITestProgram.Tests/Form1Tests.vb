@@ -64,6 +64,37 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub ConnectWaitsForTheMachineThenDisconnectSendsItsCommand()
+        Write("AppStatus=1", "MachineStatus=0")
+        PointAtIni()
+        Dim answers = Software("?ConnectCommand=1", "MachineStatus=1")
+
+        Using boxes As New MessageBoxes()
+            Raise("button1", "OnClick")
+            Assert.Equal({"Informations"}, boxes.Captions)
+        End Using
+
+        Assert.True(answers.Wait(0))
+        Assert.Equal("Machine Connected", form.Controls("label4").Text)
+        Assert.True(form.Controls("button3").Enabled)
+        Raise("button2", "OnClick")
+        Assert.Equal("1", Read("DisConnectCommand"))
+    End Sub
+
+    <Fact>
+    Public Sub ConnectWithTheSoftwareClosedStopsAtItsError()
+        Write("AppStatus=0", "MachineStatus=0")
+        PointAtIni()
+
+        Using boxes As New MessageBoxes()
+            Raise("button1", "OnClick")
+            Assert.Equal({"Critical Error"}, boxes.Captions)
+        End Using
+
+        Assert.Equal("", Read("ConnectCommand"))
+    End Sub
+
+    <Fact>
     Public Sub OpenDesignSendsThePathAndReadsTheStatus()
         Write("AppStatus=1", "DesignOpenCommandStatus=1")
         PointAtIni()

@@ -9,15 +9,17 @@ Public Class Form1
 
     Public ismachineconn As Boolean = False
     Private Sub btn_assigndesign_Click(sender As Object, e As EventArgs) Handles btn_assigndesign.Click
+        If Not ismachinecreated() Then Exit Sub
         ' Whitespace-only input is rejected, but the untrimmed text is what gets passed on.
         If txt_designname.Text.Trim().Count = 0 Then
             MessageBox.Show("Please give the design name with path")
         Else
             Dim value As Integer = machine.AssignDesign(txt_designname.Text)
-            ' Only a return of 0 updates the label; any other value leaves the previous text in
-            ' place.
+            ' A return of 0 means the design was assigned; any other value is a failure.
             If value = 0 Then
                 lbl_dsgassigned.Text = "Design Assigned Successfully"
+            Else
+                lbl_dsgassigned.Text = "Design Not Assigned"
             End If
 
         End If
@@ -25,17 +27,23 @@ Public Class Form1
     End Sub
 
     Private Sub btn_connect_Click(sender As Object, e As EventArgs) Handles btn_connect.Click
+        ' The machine of an earlier Connect is disconnected before a new one takes its place.
+        If ismachineconn = True Then
+            machine.DisConnect()
+        End If
         machine = New Newcosmic19
         machine.ConnecttoMachine("192.168.1.60")
 
     End Sub
 
     Private Sub btn_discon_Click(sender As Object, e As EventArgs) Handles btn_discon.Click
+        If Not ismachinecreated() Then Exit Sub
         machine.DisConnect()
     End Sub
 
 
     Private Sub btn_startmarking_Click(sender As Object, e As EventArgs) Handles btn_startmarking.Click
+        If Not ismachinecreated() Then Exit Sub
         machine.StartMarking(False, False)
     End Sub
 
@@ -131,17 +139,24 @@ Public Class Form1
     End Sub
 
     Private Sub btn_switch_Click(sender As Object, e As EventArgs) Handles btn_switch.Click
+        If Not ismachinecreated() Then Exit Sub
         ' Differs from btn_startmarking only in passing True as the second argument.
         machine.StartMarking(False, True)
     End Sub
 
     Private Sub btn_assignblkno_Click(sender As Object, e As EventArgs) Handles btn_assignblkno.Click
-        ' Convert.ToInt16 throws on empty or non-numeric text and on values outside -32768 to
-        ' 32767.
-        machine.BlockNumber = Convert.ToInt16(txt_blocknumber.Text)
+        If Not ismachinecreated() Then Exit Sub
+        ' Empty or non-numeric text and values outside -32768 to 32767 are refused.
+        Dim blocknumber As Short
+        If Short.TryParse(txt_blocknumber.Text, blocknumber) Then
+            machine.BlockNumber = blocknumber
+        Else
+            MessageBox.Show("Please give the block number from -32768 to 32767")
+        End If
     End Sub
 
     Private Sub btn_assigntext_Click(sender As Object, e As EventArgs) Handles btn_assigntext.Click
+        If Not ismachinecreated() Then Exit Sub
         If txt_marktext.TextLength > 0 Then
             ' Text is assigned only when BlockType is 11; any other block type or empty text
             ' leaves BlockText unchanged with no message.
@@ -156,6 +171,15 @@ Public Class Form1
 
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        If Not ismachinecreated() Then Exit Sub
         machine.ResetEmergency()
     End Sub
+
+    Private Function ismachinecreated() As Boolean
+        ' Every button but Connect needs the machine that Connect creates.
+        If machine Is Nothing Then
+            MessageBox.Show("Please connect to the machine first")
+        End If
+        Return machine IsNot Nothing
+    End Function
 End Class

@@ -111,9 +111,12 @@ Public Class Form1
     End Sub
 
     Private Sub button2_Click(sender As Object, e As EventArgs) Handles button2.Click
-        ' Disconnect is only sent after Connect has seen status 1 in this session.
+        ' Disconnect is only sent after Connect has seen status 1, once for each connection.
         If ismacconnected Then
             myini.WriteString("DisConnectCommand", "1", "AUTOMATION")
+            ismacconnected = False
+            'Disable the start marking button as machine is not connected
+            button3.Enabled = False
         End If
 
     End Sub

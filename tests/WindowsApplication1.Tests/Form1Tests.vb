@@ -28,6 +28,32 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub EachButtonBeforeConnectAsksForTheConnection()
+        form.machine = Nothing
+        form.Controls("txt_marktext").Text = "AB12"
+        Dim names As String() = {"btn_assigndesign", "btn_startmarking", "btn_switch", "Button1", "btn_discon", "btn_assignblkno", "btn_assigntext"}
+
+        Using boxes As New MessageBoxes()
+            For Each name As String In names
+                Click(name)
+            Next
+            Assert.Equal(Enumerable.Repeat("", names.Length), boxes.Captions)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ABlockNumberThatIsNoShortIsRefused()
+        Using boxes As New MessageBoxes()
+            For Each text As String In {"seven", "40000"}
+                form.Controls("txt_blocknumber").Text = text
+                Click("btn_assignblkno")
+            Next
+            Assert.Equal({"", ""}, boxes.Captions)
+        End Using
+        Assert.Equal(0S, controller.BlockNumber)
+    End Sub
+
+    <Fact>
     Public Sub EachButtonReachesTheControllerWithItsArguments()
         form.Controls("txt_blocknumber").Text = "7"
 

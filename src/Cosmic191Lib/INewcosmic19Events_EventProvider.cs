@@ -34,29 +34,13 @@ namespace Cosmic191Lib {
         /// </summary>
         private void Init() {
             System.Runtime.InteropServices.ComTypes.IConnectionPoint tempConnectionPoint = null;
-            // These sixteen bytes are the interface identifier of the event interface. They must
-            // match what the COM server exposes through its connection point container.
-            System.Guid tempEventsGuid_INewcosmic19Events = new System.Guid(new byte[] {
-                        5,
-                        207,
-                        214,
-                        65,
-                        47,
-                        70,
-                        206,
-                        77,
-                        163,
-                        40,
-                        128,
-                        55,
-                        101,
-                        155,
-                        205,
-                        192});
+            // The interface identifier of the event interface. It must match what the COM server
+            // exposes through its connection point container.
+            System.Guid tempEventsGuid_INewcosmic19Events = typeof(Cosmic191Lib.INewcosmic19Events).GUID;
             // If this call throws, neither m_ConnectionPoint nor the list is set, so the next
             // subscription runs Init again.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref tempEventsGuid_INewcosmic19Events, out tempConnectionPoint);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(tempConnectionPoint));
+            this.m_ConnectionPoint = tempConnectionPoint;
             // The list is created only here and dropped only together with the connection point,
             // so the two fields are either both null or both set.
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();

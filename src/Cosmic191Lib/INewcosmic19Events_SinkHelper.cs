@@ -45,20 +45,20 @@ namespace Cosmic191Lib
 			}
 		}
 
-		public void objectNameChanged([In, MarshalAs(UnmanagedType.BStr)] string a)
+		public void objectNameChanged([In, MarshalAs(UnmanagedType.BStr)] string p_objectName)
 		{
 			if (m_objectNameChangedDelegate != null)
 			{
-				m_objectNameChangedDelegate(a);
+				m_objectNameChangedDelegate(p_objectName);
 				return;
 			}
 		}
 
-		public void MachineState([In] bool a)
+		public void MachineState([In] bool p_isConnected)
 		{
 			if (m_MachineStateDelegate != null)
 			{
-				m_MachineStateDelegate(a);
+				m_MachineStateDelegate(p_isConnected);
 				return;
 			}
 		}
@@ -66,11 +66,11 @@ namespace Cosmic191Lib
 		/// <summary>
 		/// The error number and its description arrive together and are passed on unchanged.
 		/// </summary>
-		public void ErrorEmitted([In] int a, [In, MarshalAs(UnmanagedType.BStr)] string b)
+		public void ErrorEmitted([In] int p_ErrNum, [In, MarshalAs(UnmanagedType.BStr)] string p_ErrDescript)
 		{
 			if (m_ErrorEmittedDelegate != null)
 			{
-				m_ErrorEmittedDelegate(a, b);
+				m_ErrorEmittedDelegate(p_ErrNum, p_ErrDescript);
 				return;
 			}
 		}
@@ -78,11 +78,11 @@ namespace Cosmic191Lib
 		/// <summary>
 		/// The marking time is passed through as the raw integer the machine sends.
 		/// </summary>
-		public void MarkingComplete([In] int a)
+		public void MarkingComplete([In] int p_marktime)
 		{
 			if (m_MarkingCompleteDelegate != null)
 			{
-				m_MarkingCompleteDelegate(a);
+				m_MarkingCompleteDelegate(p_marktime);
 				return;
 			}
 		}
@@ -114,11 +114,11 @@ namespace Cosmic191Lib
 			}
 		}
 
-		public void DebugMessage([In, MarshalAs(UnmanagedType.BStr)] string a)
+		public void DebugMessage([In, MarshalAs(UnmanagedType.BStr)] string p_Message)
 		{
 			if (m_DebugMessageDelegate != null)
 			{
-				m_DebugMessageDelegate(a);
+				m_DebugMessageDelegate(p_Message);
 				return;
 			}
 		}

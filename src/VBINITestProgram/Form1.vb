@@ -15,17 +15,16 @@ Public Class Form1
         myini.FileName = textBox2.Text
     End Sub
     Private Sub button1_Click(sender As Object, e As EventArgs) Handles button1.Click
-        ' GetString returns text, which becomes a VariantType value here, so a stored "0" compares
-        ' as Empty and "1" as Null. Every status check in this form relies on that mapping.
-        Dim appopen As VariantType = myini.GetString("AppStatus", "AUTOMATION")
-        If appopen = VariantType.Empty Then
+        ' Each status key holds 0 or 1 as text, which GetString returns and is read here as a number.
+        Dim appopen As Integer = myini.GetString("AppStatus", "AUTOMATION")
+        If appopen = 0 Then
             MessageBox.Show("Marking Software Not Open,Cannot Continue", "Critical Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             'App is open now check if machine is connected 
-            Dim MACHINESTAT As VariantType = myini.GetString("MachineStatus", "AUTOMATION")
+            Dim MACHINESTAT As Integer = myini.GetString("MachineStatus", "AUTOMATION")
             ' The connect command is only sent when the status reads 0, but the wait below runs
             ' either way.
-            If MACHINESTAT = VariantType.Empty Then
+            If MACHINESTAT = 0 Then
                 'Try connecting to device as it is currently not connected
                 myini.WriteString("ConnectCommand", "1", "AUTOMATION")
             End If
@@ -37,12 +36,12 @@ Public Class Form1
             MACHINESTAT = myini.GetString("MachineStatus", "AUTOMATION")
             ' A status other than 0 or 1 matches neither branch, so no message is shown and the
             ' Start Marking button keeps its current state.
-            If MACHINESTAT = VariantType.Empty Then
+            If MACHINESTAT = 0 Then
                 MessageBox.Show("Machine Not Connected", "Critical Error")
                 ismacconnected = False
                 'Disable the start marking button as machine is not connected
                 button3.Enabled = False
-            ElseIf MACHINESTAT = VariantType.Null Then
+            ElseIf MACHINESTAT = 1 Then
 
                 MessageBox.Show("Machine Connected", "Informations")
                 label4.Text = "Machine Connected"
@@ -65,11 +64,11 @@ Public Class Form1
         Thread.Sleep(2000)
         Dim designopenstat As String
         'Check status
-        Dim designstat As VariantType = myini.GetString("DesignOpenCommandStatus", "AUTOMATION")
+        Dim designstat As Integer = myini.GetString("DesignOpenCommandStatus", "AUTOMATION")
         'reset command to 0
         myini.WriteString("DesignOpenCommandStatus", "0", "AUTOMATION")
-        'if design opening is not succesful, designstat will be returned as empty
-        If designstat = VariantType.Empty Then
+        'if design opening is not succesful, designstat will be returned as 0
+        If designstat = 0 Then
             'check if there is any error msg
             designopenstat = myini.GetString("ErrorMessage", "AUTOMATION")
             ' The message is cleared after reading so that a later check does not see it again.
@@ -151,15 +150,15 @@ Public Class Form1
         End If
         myini.WriteString("StartMarkingCommand", "1", "AUTOMATION")
         'wait for 'StartMarkingStatus' to set to 1 which is set after sending start marking command if there is any error else if continue to check for end of marking
-        Dim startmarkingstat As VariantType
+        Dim startmarkingstat As Integer
         startmarkingstat = myini.GetString("MarkingStatus", "AUTOMATION")
         ' This loop polls without sleeping. It ends when the status is no longer 0 or when a
         ' non-empty error message appears.
-        Do While startmarkingstat = VariantType.Empty
+        Do While startmarkingstat = 0
             startmarkingstat = myini.GetString("MarkingStatus", "AUTOMATION")
             'check if there is any error msg
             errormessage = myini.GetString("ErrorMessage", "AUTOMATION")
-            Dim waiting As VariantType
+            Dim waiting As Integer
             waiting = myini.GetString("WaitforStartSwitch", "AUTOMATION")
             'if errormesage is null end this else set to 'Waiting for Start' Switch to be pressed
             If Not errormessage Is Nothing Then
@@ -170,7 +169,7 @@ Public Class Form1
                 End If
 
             End If
-            If waiting = VariantType.Null Then
+            If waiting = 1 Then
                 label4.Text = "Waiting for Start Switch to be pressed"
             End If
             'update form
@@ -186,7 +185,7 @@ Public Class Form1
         ' WaitforStartSwitch is cleared whether marking started or not.
         myini.WriteString("WaitforStartSwitch", "0", "AUTOMATION")
         'if startmarking stat is successful proceed else will end here
-        If startmarkingstat = VariantType.Null Then
+        If startmarkingstat = 1 Then
             label4.Text = "Marking Started"
             'Marking has to be started now
             'Now wait for ether EndOfMarking or Emergency switch event 
@@ -199,9 +198,9 @@ Public Class Form1
                 'check if there is any error msg
                 errormessage = myini.GetString("ErrorMessage", "AUTOMATION")
                 'This has to be populated by the app after all blocks have been marked.
-                Dim endofmarking As VariantType
+                Dim endofmarking As Integer
                 endofmarking = myini.GetString("EndofMarking", "AUTOMATION")
-                If endofmarking = VariantType.Null Then 'if EndofMarking is set to null inidicates EndofMarking hence exit loop 
+                If endofmarking = 1 Then 'if EndofMarking is set to 1 inidicates EndofMarking hence exit loop 
                     'reset end of marking trigger
                     myini.WriteString("EndofMarking", "0", "AUTOMATION")
                     label4.Text = "Marking Completed"
@@ -233,8 +232,8 @@ Public Class Form1
         ' The file is re-pointed only when the path box is validated. Until then the designer
         ' default set in New is used.
         myini.FileName = textBox2.Text
-        Dim appopen As VariantType = myini.GetString("AppStatus", "AUTOMATION")
-        If appopen = VariantType.Empty Then
+        Dim appopen As Integer = myini.GetString("AppStatus", "AUTOMATION")
+        If appopen = 0 Then
             label4.Text = "App Not Open"
 
         Else
